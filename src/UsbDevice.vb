@@ -27,17 +27,17 @@ Module UsbDevice
     Public Sub enable_diag()
         Dim answer_byte As UInteger
         BufferOut(35) = &HBI     'enable diagnostics
-        HidDevice.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
+        ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
         BufferOut(35) = &H8I     'disable testing green button 
         BufferOut(32) = &H0I
-        HidDevice.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
+        ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
     End Sub
 
     Public Sub disable_diag()
         Dim answer_byte As UInteger
         BufferOut(35) = &H8I                                        'disable testing green button 
         BufferOut(32) = &H1I
-        HidDevice.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
+        ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
     End Sub
 
     Public Sub get_info()
@@ -49,7 +49,7 @@ Module UsbDevice
         ' each send, so each try gets about three ticks.
         While Not completed
             BufferOut(35) = &H7I                                    'device firmware and MCU code request
-            HidDevice.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
+            ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
             usb_timeout = 0
             While completed = False And usb_timeout < 3 And UsbCommTout = False And ExitThread = False
                 Application.DoEvents()
@@ -60,7 +60,7 @@ Module UsbDevice
         ' the first request.
         While Not completed
             BufferOut(35) = &HDI                                    'ask for grain table index   d
-            HidDevice.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
+            ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
             While completed = False And usb_timeout < 3 And UsbCommTout = False And ExitThread = False
                 Application.DoEvents()
             End While
@@ -68,7 +68,7 @@ Module UsbDevice
         If usb_timeout >= 3 Then UsbCommTout = True     'the waiting loops end on a timeout, so the timeout flag is set here
         completed = False
         BufferOut(35) = &H10I                                       'found package 10, mod-UI-bussy
-        HidDevice.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
+        ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
         enable_diag()
         Timer_usb_tout.Enabled = False
     End Sub
@@ -79,7 +79,7 @@ Module UsbDevice
         Timer_usb_tout.Enabled = True
         completed = False
         BufferOut(35) = &H3I                                        'ask for total number of grains
-        HidDevice.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
+        ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
         usb_timeout = 0
         While completed = False And usb_timeout < 3 And UsbCommTout = False And ExitThread = False
             Application.DoEvents()
@@ -93,7 +93,7 @@ Module UsbDevice
     Public Sub buzzer()
         Dim answer_byte As UInteger
         BufferOut(35) = &HAI                    'buzzer short one beep
-        HidDevice.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
+        ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
     End Sub
 
     ''' <summary>
@@ -112,19 +112,19 @@ Module UsbDevice
     Public Sub reset_package()
         Dim answer_byte As UInteger
         BufferOut(35) = &HEI                                        'reset the scale
-        HidDevice.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
+        ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
     End Sub
 
     Public Sub reset_package_fixed()
         Dim answer_byte As UInteger
         BufferOut(35) = &HFI                                        'reset executed without disabling diags
-        HidDevice.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
+        ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
     End Sub
 
     Public Sub reset_tester()
         Dim answer_byte As UInteger
         BufferOut(35) = &H9I                                        'reset the Tester
-        HidDevice.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
+        ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
     End Sub
 
 End Module

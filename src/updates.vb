@@ -45,7 +45,7 @@ Module updates
 
         completed = False
         BufferOut(35) = &H6I
-        HidDevice.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
+        ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
         While Not completed
             Application.DoEvents()
         End While
