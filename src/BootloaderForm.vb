@@ -400,11 +400,11 @@ Public Class BootloaderForm
                         FunctionClassDeviceData.cbSize = 6
                         Marshal.StructureToPtr(FunctionClassDeviceData, DeviceInterfaceDetailDataBuffer, False) 'Copy to the allocated unmanaged memory
                         If SetupDiGetDeviceInterfaceDetail(DeviceInfoSet, DeviceInterfaceData, DeviceInterfaceDetailDataBuffer, RequiredSize, IntPtr.Zero, IntPtr.Zero) Then 'Success
-                            ' The path follows the 4-byte cbSize field. ToInt32 and the cbSize of
-                            ' 6 above both assume a 32-bit process. A 64-bit process uses a
-                            ' detail-data size of 8, and there ToInt32 can throw for higher
-                            ' addresses.
-                            Dim pdevicePathName As IntPtr = New IntPtr(DeviceInterfaceDetailDataBuffer.ToInt32 + 4)
+                            ' The path follows the 4-byte cbSize field. The offset is added to the
+                            ' pointer itself, so it holds for 32- and 64-bit addresses. The cbSize
+                            ' of 6 above assumes a 32-bit process; a 64-bit process uses a
+                            ' detail-data size of 8.
+                            Dim pdevicePathName As IntPtr = IntPtr.Add(DeviceInterfaceDetailDataBuffer, 4)
                             DevicePath = Marshal.PtrToStringUni(pdevicePathName)
                             'assign device path here
                             SetupDiDestroyDeviceInfoList(DeviceInfoSet)

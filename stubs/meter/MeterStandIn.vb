@@ -198,13 +198,25 @@ Public Module Meter
         Measurements.Clear()
         For Each value As String In Settings("measurement")
             Dim fields() As Double = Numbers(value, ","c)
-            Dim number As Integer = If(fields(2) < 0, &HFFFF, CInt(fields(2)) - 1)
-            Dim moisture As Integer = CInt(Math.Round(fields(1) * 10))
-            Measurements.Add(New Byte() {CByte(fields(0)), CByte(moisture >> 8), CByte(moisture And &HFF), CByte(number >> 8), CByte(number And &HFF),
-                                         CByte(fields(3) + 20), CByte(fields(4) + 20), CByte(fields(5)), CByte(fields(6)), CByte(fields(7)), CByte(If(fields(8) < 0, &HFF, fields(8)))})
+            Dim measurement() As Byte = EmptySlot(CByte(fields(0)))
+            If fields.Length > 1 Then
+                Dim moisture As Integer = CInt(Math.Round(fields(1) * 10))
+                measurement = {CByte(fields(0)), CByte(moisture >> 8), CByte(moisture And &HFF), CByte((fields(2) - 1) / 256), CByte((fields(2) - 1) Mod 256),
+                               CByte(fields(3) + 20), CByte(fields(4) + 20), CByte(fields(5)), CByte(fields(6)), CByte(fields(7)), CByte(If(fields(8) < 0, &HFF, fields(8)))}
+            End If
+            Measurements.Add(measurement)
         Next
         Arrive(If(Setting("bootloader") = "yes", BOOTLOADER, NORMAL))
     End Sub
+
+    ''' <summary>
+    ''' A slot of erased memory: every byte &amp;HFF but the slot number.
+    ''' </summary>
+    Private Function EmptySlot(ByVal slot As Byte) As Byte()
+        Dim measurement() As Byte = Enumerable.Repeat(CByte(&HFF), 11).ToArray()
+        measurement(0) = slot
+        Return measurement
+    End Function
 
     Private Sub Arrive(ByVal newMode As Integer)
         Mode = newMode
@@ -339,7 +351,7 @@ Public Module Meter
                 Word(reply, 2, CInt(software(1)))
                 Word(reply, 5, CInt(scale(0)))
                 Word(reply, 7, CInt(scale(1)))
-                Word(reply, 10, Measurements.Where(Function(measurement) measurement(3) <> &HFF OrElse measurement(4) <> &HFF).Count())
+                Word(reply, 10, Measurements.Where(Function(measurement) measurement(1) <> &HFF).Count())
                 Answer(reply, &H7)
             Case &HD
                 Dim made() As Double = Numbers(Setting("date"), "/"c)
@@ -373,12 +385,8 @@ Public Module Meter
                 Next
             Case &H13
                 Dim index As Integer = request(0) * 256 + request(1)
-                If index < Measurements.Count Then
-                    Array.Copy(Measurements(index), reply, Measurements(index).Length)
-                Else
-                    reply(3) = &HFF
-                    reply(4) = &HFF
-                End If
+                Dim measurement() As Byte = If(index < Measurements.Count, Measurements(index), EmptySlot(&HFF))
+                Array.Copy(measurement, reply, measurement.Length)
                 Answer(reply, &H13)
             Case &H12
                 Measurements.Clear()
@@ -460,7 +468,9 @@ Public Module Meter
 
     Private Function CreateFile(ByVal name As IntPtr, ByVal access As UInteger, ByVal share As UInteger, ByVal security As IntPtr, ByVal disposition As UInteger, ByVal flags As UInteger, ByVal template As IntPtr) As IntPtr
         SyncLock Gate
-            If Mode <> BOOTLOADER OrElse Marshal.PtrToStringUni(name) <> BOOTLOADER_PATH Then
+            'Mono passes a Declare's ByVal String (VBByRefStr) as 8-bit text, whatever its charset.
+            Dim path As String = If(Marshal.ReadByte(name, 1) = 0, Marshal.PtrToStringUni(name), Marshal.PtrToStringAnsi(name))
+            If Mode <> BOOTLOADER OrElse path <> BOOTLOADER_PATH Then
                 Done(0, ERROR_FILE_NOT_FOUND)
                 Return New IntPtr(-1)
             End If
@@ -526,8 +536,8 @@ Public Module Meter
                     Next
                     BootAnswer(&H15)
                 Case &HB
-                    WriteAddress = report(3) Or (report(4) << 8) Or (report(5) << 16) Or (report(6) << 24)
-                    WriteReportsLeft = (report(7) Or (report(8) << 8)) \ 64
+                    WriteAddress = BitConverter.ToInt32(report, 3)
+                    WriteReportsLeft = BitConverter.ToUInt16(report, 7) \ 64
                 Case &H4
                     Dim image(BootAddress() - 1) As Byte
                     Array.Copy(Flash, image, image.Length)
