@@ -9,9 +9,12 @@ Public Class MeterTests
     End Sub
 
     ''' <summary>
-    ''' The meter (re)plugged as meter.txt describes it, the program connected to it.
+    ''' The meter (re)plugged as meter.txt describes it, the program connected to it. A software
+    ''' check leaves sft_check set until its Ok, No or Yes button is clicked, and after a failed
+    ''' check there is none to click: then a plugged meter isn't read. Cleared here as they would.
     ''' </summary>
     Friend Shared Sub Replug(ParamArray meter() As String)
+        sft_check = False
         Describe("plugged = no")
         WaitFor(Function() Not ahid.Connected, "the meter to go")
         Describe(meter)

@@ -14,7 +14,7 @@ Public Class UpdateTests
     ''' <summary>
     ''' "Check for Software Updates" with the update server holding files (none: no server).
     ''' </summary>
-    Private Sub Check(ParamArray serverFiles() As String)
+    Friend Shared Sub Check(ParamArray serverFiles() As String)
         Dim server As Process = If(serverFiles.Length = 0, Nothing, StartUpdateServer(ServerFolder(serverFiles)))
         Try
             Run(Sub()
@@ -26,14 +26,8 @@ Public Class UpdateTests
         End Try
     End Sub
 
-    ''' <summary>
-    ''' The meter connected and no check under way. A check leaves sft_check set until its Ok, No
-    ''' or Yes button is clicked, and after a failed check there is none to click: then a plugged
-    ''' meter isn't read. Cleared here as those buttons would.
-    ''' </summary>
     Private Sub Idle()
         Run(Sub()
-                sft_check = False
                 App().TabControl.SelectedTab = App().Connect_tab
                 MeterTests.Replug()
             End Sub)
