@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Runs the program inside the test process as its start would: the default instance of its main
 ''' form, shown on one UI thread, with the meter stand-in described by a file that the tests write,
