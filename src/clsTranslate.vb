@@ -11,6 +11,11 @@ Public Class clsTranslate
     ''' </summary>
     Private Shared m_Documents As New Dictionary(Of String, Xml.XmlDocument)
 
+    ''' <summary>
+    ''' The chosen language, read from set.ini once and shared by every instance.
+    ''' </summary>
+    Private Shared m_strLanguage As String
+
     Private m_strForm As String
     ''' <summary>
     ''' While set, a key that the language file lacks is written into it with its default text.
@@ -22,13 +27,16 @@ Public Class clsTranslate
     End Sub
 
     Public Function GetLanguage() As String
-        Dim sLanguage As String = ReadSetting("language")
-        If sLanguage = "" Then sLanguage = "English"
-        Return sLanguage
+        If m_strLanguage Is Nothing Then
+            m_strLanguage = ReadSetting("language")
+            If m_strLanguage = "" Then m_strLanguage = "English"
+        End If
+        Return m_strLanguage
     End Function
 
     Public Sub SetLanguage(ByVal strLanguage As String)
         WriteSetting("language", strLanguage)
+        m_strLanguage = strLanguage
     End Sub
 
     Public Sub SetForm(ByVal strForm As String)

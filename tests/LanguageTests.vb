@@ -22,6 +22,7 @@ Public Class LanguageTests
                     App().ComboBox1.SelectedItem = "Deutsch"
                     Assert.Equal({"Messdaten", "Herunterladen", "GETREIDE", "Verbindungsanleitung", "Clear memory"}, Texts())
                     Assert.Equal("Deutsch", New clsTranslate("main.vb").GetLanguage())
+                    Assert.Equal("Deutsch", ReadSetting("language"))
                 Finally
                     App().ComboBox1.SelectedItem = "English"
                 End Try

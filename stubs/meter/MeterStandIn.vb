@@ -182,10 +182,14 @@ Public Module Meter
 
 #Region "Plug events"
 
+    ''' <summary>
+    ''' Mono's internal XplatUI.PostMessage(hwnd, msg, wParam, lParam), which reaches a window's
+    ''' WndProc from any thread.
+    ''' </summary>
+    Private ReadOnly XplatUIPostMessage As Reflection.MethodInfo = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI").GetMethods(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).First(Function(method) method.Name = "PostMessage" AndAlso method.GetParameters().Length = 4)
+
     Private Sub PostMessage(ByVal hwnd As IntPtr, ByVal message As Integer, ByVal wParam As Integer, ByVal lParam As Integer)
-        Dim XplatUI As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI")
-        Dim post As Reflection.MethodInfo = XplatUI.GetMethods(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).First(Function(method) method.Name = "PostMessage" AndAlso method.GetParameters().Length = 4)
-        post.Invoke(Nothing, New Object() {hwnd, [Enum].ToObject(post.GetParameters()(1).ParameterType, message), New IntPtr(wParam), New IntPtr(lParam)})
+        XplatUIPostMessage.Invoke(Nothing, New Object() {hwnd, [Enum].ToObject(XplatUIPostMessage.GetParameters()(1).ParameterType, message), New IntPtr(wParam), New IntPtr(lParam)})
     End Sub
 
     Private Sub DeviceChange(ByVal wParam As Integer)
