@@ -71,7 +71,8 @@ Public Module TestProgram
     End Sub
 
     ''' <summary>
-    ''' Runs test code on the UI thread and hands back what it threw.
+    ''' Runs test code on the UI thread and hands back what it threw; fails when the UI thread
+    ''' hasn't run it within two minutes.
     ''' </summary>
     Public Sub Run(ByVal test As Action)
         Dim failure As Exception = Nothing
@@ -85,7 +86,7 @@ Public Module TestProgram
                              done.Set()
                          End Try
                      End Sub)
-            done.Wait()
+            If Not done.Wait(TimeSpan.FromMinutes(2)) Then Throw New Xunit.Sdk.XunitException("The program's UI thread hangs")
         End Using
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub

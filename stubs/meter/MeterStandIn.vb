@@ -343,9 +343,10 @@ Public Module Meter
     End Function
 
     ''' <summary>
-    ''' The meter's answer to the command in byte 35.
+    ''' The meter's answer to the command in byte 35; none to a command listed as unanswered.
     ''' </summary>
     Private Sub Command(ByVal request() As Byte)
+        If Settings("unanswered").Contains(request(35).ToString()) Then Return
         Dim reply(63) As Byte
         Select Case request(35)
             Case &H7
