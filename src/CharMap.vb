@@ -333,7 +333,7 @@ Module CharMap
                 char_array(14) = 905    'Ή
                 char_array(15) = 906    'Ί
                 char_array(16) = 908    'Ό
-                char_array(17) = 933    'Ύ
+                char_array(17) = 910    'Ύ
                 char_array(18) = 911    'Ώ
                 char_array(19) = 912    'ΐ
                 ' From here to index 36 the index is the code minus 893, e.g. Α (913) at 20. Code
@@ -427,7 +427,7 @@ Module CharMap
                 char_array(104) = 1058  'Т'
                 char_array(105) = 1059  'У'
                 char_array(106) = 1060  'Ф'
-                char_array(107) = 935   'Х
+                char_array(107) = 1061  'Х
                 char_array(108) = 1062  'Ц'
                 char_array(109) = 1063  'Ч'
                 char_array(110) = 1064  'Ш'

@@ -501,9 +501,9 @@ Partial Public Class Main
 
         DlMeasurements = 0
 
-        ' This method resets DlMeasurements to 0 but never increments it. The loop ends only when
-        ' that public field reaches the meter's count, while usiMeasureIndex advances once per
-        ' request.
+        ' This method resets DlMeasurements to 0 but never increments it. The loop ends when that
+        ' public field reaches the meter's count, or when a request gets no reply, while
+        ' usiMeasureIndex advances once per request.
         While DlMeasurements < ahid.number_of_measurements_in_memory  'download all measurements. No filtering needed as read all measurements 
             ' The flag must be cleared before the write; otherwise the wait below sees the
             ' previous reply and moves on at once.
@@ -520,11 +520,16 @@ Partial Public Class Main
 
             End If
             ProgressBar_measdata.Value = CInt(usiMeasureIndex)
-            ' This wait has no time limit. It pumps messages until the reply flag is set, so a
-            ' reply that never arrives keeps the loop running.
+            ' This pumps messages until the reply flag is set. As in the memory clear, it gives up
+            ' after 5 seconds, and a reply that never arrives ends the download.
+            Dim t1 As DateTime = Now
             While ahid.exteedata_received = False
                 Application.DoEvents()
+                If DateDiff("s", t1, Now) > 5 Then
+                    Exit While
+                End If
             End While
+            If ahid.exteedata_received = False Then Exit While
             usiMeasureIndex += 1
         End While
 
@@ -552,7 +557,7 @@ Partial Public Class Main
             ProgressBar_measdata.Value = 300
 
             Dim t1 As DateTime = Now
-            ' Unlike the download, this wait gives up once DateDiff reports more than 5 whole
+            ' Like the download, this wait gives up once DateDiff reports more than 5 whole
             ' seconds since the write.
             While ahid.exteedata_received = False
                 Application.DoEvents()
@@ -562,9 +567,9 @@ Partial Public Class Main
             End While
             ProgressBar_measdata.Value = 0
             measdatastatus_label.Text = ""
-            ' The count is zeroed even when the wait above timed out without a reply. After that,
-            ' a download sends no requests until the count is set again.
-            ahid.number_of_measurements_in_memory = CStr(0)
+            ' The count is zeroed only when the meter confirmed the erase. After that, a download
+            ' sends no requests until the count is set again.
+            If ahid.exteedata_received Then ahid.number_of_measurements_in_memory = CStr(0)
         End If
     End Sub
     Private Sub measdata_tab_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles measdata_tab.Click

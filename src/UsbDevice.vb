@@ -56,11 +56,11 @@ Module UsbDevice
             End While
         End While
         completed = False
-        ' usb_timeout is not cleared for this request, so its wait continues the count left from
-        ' the first request.
+        ' This request is resent the same way, usb_timeout cleared after each send.
         While Not completed
             BufferOut(35) = &HDI                                    'ask for grain table index   d
             ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
+            usb_timeout = 0
             While completed = False And usb_timeout < 3 And UsbCommTout = False And ExitThread = False
                 Application.DoEvents()
             End While

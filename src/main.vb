@@ -454,9 +454,9 @@ Partial Public Class Main
                 Dim BufferInCorrect As Double
                 If meastype = 0 Then
                     ' For moisture readings the grain's plus correction, read back from column 3
-                    ' of the grain table, is added to the raw moisture. Temperature readings leave
-                    ' the sum at 0.
-                    BufferInCorrect = tempMoisture + DataGridView_Grain.Item(3, BufferIn(10)).Value.Replace("%", "")
+                    ' of the grain table, is added to the raw moisture; no grain (&HFF) adds none.
+                    ' Temperature readings leave the sum at 0.
+                    BufferInCorrect = tempMoisture + If(BufferIn(10) = &HFF, 0, DataGridView_Grain.Item(3, BufferIn(10)).Value.Replace("%", ""))
                 End If
                 Dim plus_quality As String
                 plus_quality = FormatNumber(CDbl(BufferInCorrect.ToString), 1) + "%" 'Divided to one decimal point
@@ -694,6 +694,8 @@ Partial Public Class Main
     Protected Sub Load_textboxes()
 
         UsbCommTout = False
+        ' Cleared here so that the wait in Dlg_OnDeviceChange waits for this load's replies.
+        MeterSerialRead = False : MeterSwVersionRead = False
 
         get_info()  'Get all settings readable by PC
 

@@ -67,6 +67,55 @@ Public Class MeterTests
                 Assert.Equal({"3|4|---|---|---|---|18|64|---|---|temperature",
                               "2|2|Barley|14.7%|20|68|19|66|35|push|moisture",
                               "1|1|Rye|14.5%|25|77|21|70|40|button|moisture"}, Download())
+                Replug("measurement = 0, 14.5, 1, 25, 21, 40, 1, 0, -")
+                Assert.Equal({"1|1|---|14.5%|25|77|21|70|40|button|moisture"}, Download())
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Download_ends_when_the_meter_does_not_answer()
+        Run(Sub()
+                Replug("unanswered = 19")
+                Assert.Empty(Download())
+                Assert.Equal("", App().measdatastatus_label.Text)
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The grain table request unanswered at first: it is sent again while the program waits.
+    ''' </summary>
+    <Fact>
+    Public Sub A_late_answer_to_the_grain_table_request_still_connects()
+        Run(Sub()
+                sft_check = False
+                Describe("plugged = no")
+                WaitFor(Function() Not ahid.Connected, "the meter to go")
+            End Sub)
+        Describe("unanswered = 13")
+        Threading.Thread.Sleep(5000)
+        Describe()
+        Run(Sub()
+                WaitFor(Function() App().TextBox_USB.Text = "Device Connected!" AndAlso App().TextBox_Serial.Text = "4711", "the meter")
+                Assert.Equal(3, App().DataGridView_Grain.Rows.Count)
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The display table of firmware 1003 and later, code page 2: Ύ at 17, Х at 107, and Υ only at 39.
+    ''' </summary>
+    <Fact>
+    Public Sub Newer_firmware_table_holds_each_letter_at_its_index()
+        Run(Sub()
+                Try
+                    codepage = 2
+                    fw_version = "1003"
+                    CharMap.load_char_array()
+                    Assert.Equal({910, 1061}, {char_array(17), char_array(107)})
+                    Assert.Equal(39, Array.IndexOf(char_array, 933))
+                Finally
+                    codepage = 0
+                    CharMap.load_char_array()
+                End Try
             End Sub)
     End Sub
 
