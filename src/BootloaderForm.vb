@@ -225,7 +225,8 @@ Public Class BootloaderForm
         DeviceBroadcastHeaderBuffer = IntPtr.Zero
         DeviceBroadcastHeaderBuffer = Marshal.AllocHGlobal(Marshal.SizeOf(DeviceBroadcastHeader2))
         Marshal.StructureToPtr(DeviceBroadcastHeader2, DeviceBroadcastHeaderBuffer, False)
-        RegisterDeviceNotification(Me.Handle, DeviceBroadcastHeaderBuffer, DEVICE_NOTIFY_WINDOW_HANDLE)
+        ' Registered on the first call only; a repeat call (only_init_values) keeps that registration.
+        If Not only_init_values Then RegisterDeviceNotification(Me.Handle, DeviceBroadcastHeaderBuffer, DEVICE_NOTIFY_WINDOW_HANDLE)
         Marshal.FreeHGlobal(DeviceBroadcastHeaderBuffer)
         'At this point the device is registered to assign notifications.
         'When WM_DEVICECHANGE notifications are generated, the WndProc method of this form will be called to process the messages.
@@ -436,8 +437,8 @@ ErrorHandler:
     End Function
     '*********************************************************************************************************************************
     Private Sub FormUpdateTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FormUpdateTimer.Tick
-        ' One reply row is handled per tick (6 ms interval). DataRecieved stays set until
-        ' readindex catches up with writeindex.
+        ' One reply row is handled per tick (6 ms interval) while readindex trails writeindex, so a
+        ' row stored while DataRecieved is being cleared is still handled on the next tick.
         If AttachedState = True Then
             StatusBox_txtbx.Text = "Connected"
             If Not oneshot Then
@@ -477,7 +478,7 @@ ErrorHandler:
             BLmode = True
         End If
         If AttachedState = True Then
-            If DataRecieved Then
+            If readindex <> writeindex Then
                 'process data
                 For i = 0 To 64
                     BufferIn(i) = Readbuffer(readindex, i)
@@ -621,11 +622,12 @@ ErrorHandler:
                         Main.Soft_update_status.Text = "Updating software!"
                         Main.Soft_update_status.Refresh()
 
-                        ' The erase reply starts the first 1 KB block, and each write reply starts
-                        ' another until PerComp reaches Maximum. Example: BootAddress 0x17400
-                        ' gives Maximum = Fix(95231/1024) = 92, so 93 blocks (95232 bytes) are
-                        ' written, ending exactly at BootAddress.
+                        ' The erase reply starts the first 1 KB block from PerComp 0, and each write
+                        ' reply starts another until PerComp reaches Maximum. Example: BootAddress
+                        ' 0x17400 gives Maximum = Fix(95231/1024) = 92, so 93 blocks (95232 bytes)
+                        ' are written, ending exactly at BootAddress.
                         PerComp.Maximum = Fix((BootAddress - 1) / 1024)
+                        PerComp.Value = 0
                         Main.SetupProgressBar(0, Fix((BootAddress - 1) / 1024), 10)
                         FLASHbuffIndex = 0
                         Write64 = True
@@ -929,76 +931,76 @@ ErrorHandler:
             Exit Sub
         End If
 
-        Dim sr As New System.IO.StreamReader(software_update_filename)
-
         Dim failure As Boolean = False
-        Do While sr.Peek() <> -1
-            TempBuffStr = Trim(sr.ReadLine())
-            If TempBuffStr.Length > 0 Then
-                If TempBuffStr(0) = ":" Then
-                    TempBuffStr = Mid(TempBuffStr, 2, TempBuffStr.Length - 1)
-                Else
-                    Console.WriteLine("ERROR: no leading ':' in row")
-                    failure = True
-                End If
-                LineLength = Convert.ToInt32(Mid(TempBuffStr, 1, 2), 16)
-                ' Records with length 0 are skipped whole, including the standard EOF record
-                ' ":00000001FF", so reading normally ends at the end of the file.
-                If LineLength <> 0 Then
-                    LineAddress = Convert.ToInt32(Mid(TempBuffStr, 3, 4), 16)
-                    LineType = Convert.ToInt32(Mid(TempBuffStr, 7, 2), 16)
-                    LineString = Mid(TempBuffStr, 9, (LineLength * 2))
-                    LineChecksum = Convert.ToInt32(Mid(TempBuffStr, (LineLength * 2) + 9, 2), 16)
-                    tempShort = 0
-                    For i As Byte = 0 To LineLength + 3
-                        ' The checksum sums the length, address, type and data bytes (LineLength +
-                        ' 4 bytes), then takes the two's complement, whose low byte must equal the
-                        ' record's last byte. Example ":020000040001F9": 02+00+00+04+00+01 = 07,
-                        ' and the two's complement low byte is F9.
-                        tempShort += Convert.ToInt16(Mid(TempBuffStr, (i * 2) + 1, 2), 16)
-                    Next
-                    tempShort = (Not tempShort) + 1
-                    If ((tempShort And &HFF) <> LineChecksum) Then
-                        Console.WriteLine("ERROR: Checksum")
+        Using sr As New System.IO.StreamReader(software_update_filename)
+
+            Do While sr.Peek() <> -1
+                TempBuffStr = Trim(sr.ReadLine())
+                If TempBuffStr.Length > 0 Then
+                    If TempBuffStr(0) = ":" Then
+                        TempBuffStr = Mid(TempBuffStr, 2, TempBuffStr.Length - 1)
+                    Else
+                        Console.WriteLine("ERROR: no leading ':' in row")
                         failure = True
                     End If
+                    LineLength = Convert.ToInt32(Mid(TempBuffStr, 1, 2), 16)
+                    ' Records with length 0 are skipped whole, including the standard EOF record
+                    ' ":00000001FF", so reading normally ends at the end of the file.
+                    If LineLength <> 0 Then
+                        LineAddress = Convert.ToInt32(Mid(TempBuffStr, 3, 4), 16)
+                        LineType = Convert.ToInt32(Mid(TempBuffStr, 7, 2), 16)
+                        LineString = Mid(TempBuffStr, 9, (LineLength * 2))
+                        LineChecksum = Convert.ToInt32(Mid(TempBuffStr, (LineLength * 2) + 9, 2), 16)
+                        tempShort = 0
+                        For i As Byte = 0 To LineLength + 3
+                            ' The checksum sums the length, address, type and data bytes (LineLength +
+                            ' 4 bytes), then takes the two's complement, whose low byte must equal the
+                            ' record's last byte. Example ":020000040001F9": 02+00+00+04+00+01 = 07,
+                            ' and the two's complement low byte is F9.
+                            tempShort += Convert.ToInt16(Mid(TempBuffStr, (i * 2) + 1, 2), 16)
+                        Next
+                        tempShort = (Not tempShort) + 1
+                        If ((tempShort And &HFF) <> LineChecksum) Then
+                            Console.WriteLine("ERROR: Checksum")
+                            failure = True
+                        End If
 
-                    ' Once failure is set, reading stops, and the method exits before setting
-                    ' EraseBlock, so the file is never programmed.
-                    If failure Then
-                        Console.WriteLine("ERROR: Hex File Error")
-                        Main.Soft_update_status.Text = "Software updating failed!"
-                        Main.Soft_update_status.Refresh()
-                        Exit Do
-                    End If
-
-                    Select Case LineType
-                        Case HEX_FILE_EOF
+                        ' Once failure is set, reading stops, and the method exits before setting
+                        ' EraseBlock, so the file is never programmed.
+                        If failure Then
+                            Console.WriteLine("ERROR: Hex File Error")
+                            Main.Soft_update_status.Text = "Software updating failed!"
+                            Main.Soft_update_status.Refresh()
                             Exit Do
-                        Case HEX_FILE_EXTENDED_LINEAR_ADDRESS
-                            ' Type 4 sets the upper 16 address bits for the data records that
-                            ' follow. Example: after ":020000040001F9", a data record at 0x7400
-                            ' lands at 0x17400.
-                            Address = Convert.ToInt32(LineString, 16)
-                        Case HEX_FILE_DATA
-                            Dim NativeAddress As Long
-                            NativeAddress = (Address << 16) + LineAddress
+                        End If
 
-                            If (LineLength = 0) Then
-                                Continue Do
-                            End If
+                        Select Case LineType
+                            Case HEX_FILE_EOF
+                                Exit Do
+                            Case HEX_FILE_EXTENDED_LINEAR_ADDRESS
+                                ' Type 4 sets the upper 16 address bits for the data records that
+                                ' follow. Example: after ":020000040001F9", a data record at 0x7400
+                                ' lands at 0x17400.
+                                Address = Convert.ToInt32(LineString, 16)
+                            Case HEX_FILE_DATA
+                                Dim NativeAddress As Long
+                                NativeAddress = (Address << 16) + LineAddress
 
-                            For i As Byte = 0 To LineLength - 1
-                                ' NativeAddress + LineLength must stay within FLASHbuffer (0 to
-                                ' 131072); data outside it throws, and nothing here catches it.
-                                FLASHbuffer(NativeAddress + i) = Convert.ToByte(Mid(LineString, (i * 2) + 1, 2), 16)
-                            Next
-                        Case Else
-                    End Select
+                                If (LineLength = 0) Then
+                                    Continue Do
+                                End If
+
+                                For i As Byte = 0 To LineLength - 1
+                                    ' NativeAddress + LineLength must stay within FLASHbuffer (0 to
+                                    ' 131072); data outside it throws, and nothing here catches it.
+                                    FLASHbuffer(NativeAddress + i) = Convert.ToByte(Mid(LineString, (i * 2) + 1, 2), 16)
+                                Next
+                            Case Else
+                        End Select
+                    End If
                 End If
-            End If
-        Loop
-        sr.Close()
+            Loop
+        End Using
 
         If failure Then
             Exit Sub

@@ -33,7 +33,7 @@ Partial Public Class Main
 
             End If
 
-            If Soft_update_status.Text = "software_updating_failed" Then
+            If Soft_update_status.Text = "Software updating failed!" Then
                 Label_Soft_inst1.Show()
                 Label_Soft_inst2.Show()
                 Label_Soft_inst3.Hide()

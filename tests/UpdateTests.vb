@@ -74,6 +74,25 @@ Public Class UpdateTests
     End Sub
 
     <Fact>
+    Public Sub A_damaged_update_file_fails_and_offers_retry()
+        Idle()
+        Check("260_8.hex")
+        Run(Sub()
+                Dim lines() As String = File.ReadAllLines(Downloaded)
+                lines(1) = lines(1).Replace(":10000000", ":10000001")
+                File.WriteAllLines(Downloaded, lines)
+                App().Button_Soft_Yes.PerformClick()
+                Describe("up = yes")
+                App().Button_SFT_Update.PerformClick()
+                WaitFor(Function() App().Button_SFT_Retry.Visible, "the retry", 60)
+                Assert.StartsWith("There was a problem updating the software.", App().Label_Soft_inst1.Text)
+                Describe()
+                App().Button_SFT_Retry.PerformClick()
+                WaitFor(Function() App().TextBox_USB.Text = "Device Connected!" AndAlso ahid.Connected AndAlso Not File.Exists(Downloaded), "the meter back")
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Same_version_on_the_server_is_no_new_software()
         Idle()
         Check("260_8.hex=260_7.hex", "260_8.hex=261_9.hex")
