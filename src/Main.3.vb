@@ -49,44 +49,51 @@ Partial Public Class Main
 
 		' Get File Name
 		If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-			'open booksheet
+			' Finally puts the culture back and releases the objects also when a step below throws,
+			' for example a save into a file that can't be written.
 			Try
-				oBook = oExcel.Workbooks.Add
-			Catch
-				MessageBox.Show(Translate.TranslateTextualValue("message_box_no_excel", "Excel is not properly installed!"))
-				Return
+				'open booksheet
+				Try
+					oBook = oExcel.Workbooks.Add
+				Catch
+					MessageBox.Show(Translate.TranslateTextualValue("message_box_no_excel", "Excel is not properly installed!"))
+					oExcel.Quit()
+					Return
+				End Try
+
+				'Worksheet that will be used
+				oSheet = oBook.Worksheets(1)
+				oSheet.Activate()
+
+				' paste from clipboard and save file
+				oSheet.PasteSpecial(oSheet.Cells(1, 1), , , , , , True)
+
+				'with excel 2000 this is the correct setting font for the first row
+				oSheet.Rows(1).Font.Bold = True
+
+				'Save file
+				oExcel.DisplayAlerts = False
+				' Alerts are off so that saving over an existing file does not raise an Excel prompt.
+				' 56 is xlExcel8, the Excel 97-2003 format that the .xls name stands for.
+				oSheet.SaveAs(SaveFileDialog1.FileName, 56)
+
+				'Quit Excel
+				oBook.Close()
+				' The workbook is closed and Excel quit before the file is opened, so the saved file
+				' is opened through its file association rather than in this instance.
+				oExcel.Quit()
+
+				'Open file
+				System.Diagnostics.Process.Start(SaveFileDialog1.FileName)
+			Finally
+				'Restore the culture
+				System.Threading.Thread.CurrentThread.CurrentCulture = old_culture
+
+				'Release used objects
+				If (Not (oBook Is Nothing)) Then Marshal.ReleaseComObject(oBook)
+				If (Not (oSheet Is Nothing)) Then Marshal.ReleaseComObject(oSheet)
+				Marshal.ReleaseComObject(oExcel)
 			End Try
-
-			'Worksheet that will be used
-			oSheet = oBook.Worksheets(1)
-			oSheet.Activate()
-
-			' paste from clipboard and save file
-			oSheet.PasteSpecial(oSheet.Cells(1, 1), , , , , , True)
-
-			'with excel 2000 this is the correct setting font for the first row
-			oSheet.Rows(1).Font.Bold = True
-
-			'Save file
-			oExcel.DisplayAlerts = False
-			' Alerts are off so that saving over an existing file does not raise an Excel prompt.
-			oSheet.SaveAs(SaveFileDialog1.FileName)
-
-			'Quit Excel
-			oBook.Close()
-			' The workbook is closed and Excel quit before the file is opened, so the saved file
-			' is opened through its file association rather than in this instance.
-			oExcel.Quit()
-
-			'Open file
-			System.Diagnostics.Process.Start(SaveFileDialog1.FileName)
-
-			'Restore the culture
-			System.Threading.Thread.CurrentThread.CurrentCulture = old_culture
-
-			'Release used objects
-			If (Not (oBook Is Nothing)) Then Marshal.ReleaseComObject(oBook)
-			If (Not (oSheet Is Nothing)) Then Marshal.ReleaseComObject(oSheet)
 		Else
 			'Restore the culture and quit Excel
 			System.Threading.Thread.CurrentThread.CurrentCulture = old_culture
@@ -123,13 +130,13 @@ Partial Public Class Main
 		' Write file
 		If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
 			Using dataFile = New System.IO.StreamWriter(SaveFileDialog1.FileName)
-				dataFile.WriteLine(String.Join(",", headerLabels))
+				dataFile.WriteLine("""" & String.Join(""",""", headerLabels.Select(Function(label) label.Replace("""", """"""))) & """")
 				' The rows query is evaluated here, reading the grid at write time. The
 				' placeholder new row is skipped and empty cells become empty strings.
 				For Each row As String() In stringRows
-					' Every cell is quoted, so a row of 1.5 and ok is written as "1.5","ok". The
-					' header line is written unquoted.
-					dataFile.WriteLine("""" & String.Join(""",""", row) & """")
+					' Every cell is quoted, its quotes doubled, so a row of 1.5 and ok is written as
+					' "1.5","ok". The header line is written the same way.
+					dataFile.WriteLine("""" & String.Join(""",""", row.Select(Function(cell) cell.Replace("""", """"""))) & """")
 				Next
 			End Using
 		End If

@@ -159,14 +159,15 @@ Public Class MeterTests
             End Sub)
         Dim lines() As String = File.ReadAllLines(csv)
         File.Delete(csv)
-        Assert.StartsWith("Measurement number,Bale Number,Bale type,Moisture,", lines(0))
+        Assert.StartsWith("""Measurement number"",""Bale Number"",""Bale type"",""Moisture"",", lines(0))
         Assert.Equal("""3"",""4"",""---"",""---"",""---"",""---"",""18"",""64"",""---"",""---"",""temperature""", lines(1))
         Assert.Equal(4, lines.Length)
     End Sub
 
     ''' <summary>
     ''' Excel is the stand-in of stubs/excel. After saving, the program's Process.Start of the file
-    ''' throws here (no desktop opens an .xls), as Marshal.ReleaseComObject would after it.
+    ''' throws here (no desktop opens an .xls), as Marshal.ReleaseComObject would after it; the
+    ''' user's culture is back all the same.
     ''' </summary>
     <Fact>
     Public Sub Save_as_xls_writes_every_row_and_cancel_writes_nothing()
@@ -178,7 +179,14 @@ Public Class MeterTests
                 App().Button_export2excel.PerformClick()
                 Assert.False(File.Exists(xls))
                 Answers.Enqueue(xls)
-                Assert.ThrowsAny(Of Exception)(Sub() App().Button_export2excel.PerformClick())
+                Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+                Try
+                    Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                    Assert.ThrowsAny(Of Exception)(Sub() App().Button_export2excel.PerformClick())
+                    Assert.Equal("de-DE", Threading.Thread.CurrentThread.CurrentCulture.Name)
+                Finally
+                    Threading.Thread.CurrentThread.CurrentCulture = culture
+                End Try
             End Sub)
         Dim lines() As String = File.ReadAllLines(xls)
         File.Delete(xls)

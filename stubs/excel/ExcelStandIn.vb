@@ -75,9 +75,10 @@ Public Class Worksheet
     End Sub
 
     ''' <summary>
-    ''' Writes the cells as tab-separated text, a row a line; a missing cell is empty.
+    ''' Writes the cells as tab-separated text, a row a line; a missing cell is empty. FileFormat
+    ''' is taken and not followed.
     ''' </summary>
-    Public Sub SaveAs(ByVal Filename As String)
+    Public Sub SaveAs(ByVal Filename As String, Optional ByVal FileFormat As Object = Nothing)
         IO.File.WriteAllLines(Filename, Values.Select(Function(row) String.Join(ChrW(9), Enumerable.Range(1, row.Value.Keys.Max()).Select(Function(column) If(row.Value.ContainsKey(column), row.Value(column), "")))))
     End Sub
 
