@@ -127,16 +127,18 @@ Partial Public Class Main
 		SaveFileDialog1.RestoreDirectory = True
 		SaveFileDialog1.FileName = "data_" + CurrentDateTime + ".csv"
 
+		' Every field is quoted, its quotes doubled, so a row of 1.5 and ok is written as "1.5","ok".
+		' The header line is written the same way.
+		Dim csvLine As Func(Of IEnumerable(Of String), String) = Function(fields) """" & String.Join(""",""", fields.Select(Function(field) field.Replace("""", """"""))) & """"
+
 		' Write file
 		If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
 			Using dataFile = New System.IO.StreamWriter(SaveFileDialog1.FileName)
-				dataFile.WriteLine("""" & String.Join(""",""", headerLabels.Select(Function(label) label.Replace("""", """"""))) & """")
+				dataFile.WriteLine(csvLine(headerLabels))
 				' The rows query is evaluated here, reading the grid at write time. The
 				' placeholder new row is skipped and empty cells become empty strings.
 				For Each row As String() In stringRows
-					' Every cell is quoted, its quotes doubled, so a row of 1.5 and ok is written as
-					' "1.5","ok". The header line is written the same way.
-					dataFile.WriteLine("""" & String.Join(""",""", row.Select(Function(cell) cell.Replace("""", """"""))) & """")
+					dataFile.WriteLine(csvLine(row))
 				Next
 			End Using
 		End If
