@@ -162,7 +162,7 @@ Public Class BootloaderForm
         writeindex = 0
         eeindex = 0
         FLASHbuffIndex = 0
-        reboot = False
+        Reboot = False
 
         GetInfo = False
         Sync = False
@@ -217,14 +217,14 @@ Public Class BootloaderForm
         'Register this window for device change notifications, so that attachment of the USB device is rechecked in WndProc
         'whenever the device is plugged in or removed.
 
-        Dim DeviceBroadcastHeader2 As New DEV_BROADCAST_DEVICEINTERFACE
-        DeviceBroadcastHeader2.dbcc_devicetype = DBT_DEVTYP_DEVICEINTERFACE
-        DeviceBroadcastHeader2.dbcc_size = CType(Marshal.SizeOf(DeviceBroadcastHeader2), UInt32)
-        DeviceBroadcastHeader2.dbcc_reserved = 0
-        DeviceBroadcastHeader2.dbcc_classguid = InterfaceClassGuid
+        Dim DeviceBroadcastHeader As New DEV_BROADCAST_DEVICEINTERFACE
+        DeviceBroadcastHeader.dbcc_devicetype = DBT_DEVTYP_DEVICEINTERFACE
+        DeviceBroadcastHeader.dbcc_size = CType(Marshal.SizeOf(DeviceBroadcastHeader), UInt32)
+        DeviceBroadcastHeader.dbcc_reserved = 0
+        DeviceBroadcastHeader.dbcc_classguid = InterfaceClassGuid
         DeviceBroadcastHeaderBuffer = IntPtr.Zero
-        DeviceBroadcastHeaderBuffer = Marshal.AllocHGlobal(Marshal.SizeOf(DeviceBroadcastHeader2))
-        Marshal.StructureToPtr(DeviceBroadcastHeader2, DeviceBroadcastHeaderBuffer, False)
+        DeviceBroadcastHeaderBuffer = Marshal.AllocHGlobal(Marshal.SizeOf(DeviceBroadcastHeader))
+        Marshal.StructureToPtr(DeviceBroadcastHeader, DeviceBroadcastHeaderBuffer, False)
         ' Registered on the first call only; a repeat call (only_init_values) keeps that registration.
         If Not only_init_values Then RegisterDeviceNotification(Me.Handle, DeviceBroadcastHeaderBuffer, DEVICE_NOTIFY_WINDOW_HANDLE)
         Marshal.FreeHGlobal(DeviceBroadcastHeaderBuffer)
@@ -279,23 +279,23 @@ Public Class BootloaderForm
     ''' Closing only requests the reboot command; the worker sends it on its next pass if the device
     ''' is still attached.
     ''' </summary>
-    Private Sub boot_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        reboot = True
+    Private Sub BootloaderForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        Reboot = True
     End Sub
     '************************************************************************************************
     'Rechecks the USB device when Windows reports a device change, such as the device being plugged in or unplugged.
     Protected Overrides Sub WndProc(ByRef m As Message)
         If (m.Msg = WM_DEVICECHANGE) Then
             If (m.WParam = DBT_DEVICEARRIVAL) Or (m.WParam = DBT_DEVICEREMOVEPENDING) Or (m.WParam = DBT_DEVICEREMOVECOMPLETE) Or (m.WParam = DBT_CONFIGCHANGED) Then
-                ' Handles are reopened only while start_update or read_processor is set.
-                ' read_processor is cleared once a reopen is tried, so it acts as a one-time
+                ' Handles are reopened only while Start_update or Read_processor is set.
+                ' Read_processor is cleared once a reopen is tried, so it acts as a one-time
                 ' request. In every other case the device is treated as gone.
-                If (CheckIfPresentAndGetUSBDevicePath() And start_update = True) Or CheckIfPresentAndGetUSBDevicePath() And read_processor = True Then 'True if device is present
+                If (CheckIfPresentAndGetUSBDevicePath() And Start_update = True) Or CheckIfPresentAndGetUSBDevicePath() And Read_processor = True Then 'True if device is present
                     'Save to the WriteHandleToUSBDevice class variable
                     'Don't specify FileOverlapped for the Write handle
                     'The write overlapped structure is not used for this application
                     If (AttachedState = False) Or (AttachedButBroken = True) Then
-                        read_processor = False
+                        Read_processor = False
                         WriteHandleToUSBDevice = CreateFile(DevicePath, GENERIC_WRITE, FILE_SHARE_READ Or (FILE_SHARE_WRITE), IntPtr.Zero, OPEN_EXISTING, 0, IntPtr.Zero)
                         Dim ErrorStatusWrite As UInt32 = CType(Marshal.GetLastWin32Error, UInt32)
                         ReadHandleToUSBDevice = CreateFile(DevicePath, GENERIC_READ, FILE_SHARE_READ Or (FILE_SHARE_WRITE), IntPtr.Zero, OPEN_EXISTING, 0, IntPtr.Zero)
@@ -660,7 +660,7 @@ ErrorHandler:
         Console.Write("READ")
 
         ' Each pass first reads a pending reply, then sends at most one request, in the order
-        ' GetInfo, BLmode, Sync, Write64, EraseBlock, reboot. The handles are not overlapped, so
+        ' GetInfo, BLmode, Sync, Write64, EraseBlock, Reboot. The handles are not overlapped, so
         ' ReadFile blocks until the device answers, which paces every request to its reply.
         ' Exceptions are swallowed so one failed transfer does not end the loop.
         Do While ExitThread = False
@@ -775,8 +775,8 @@ ErrorHandler:
                         ' arrives, so writing always begins at address 0.
                         FLASHbuffIndex = 0
                         WriteFile(WriteHandleToUSBDevice, DataIn, BufferSize, NumberOfBytesWritten, IntPtr.Zero)
-                    ElseIf reboot Then
-                        reboot = False
+                    ElseIf Reboot Then
+                        Reboot = False
                         DataIn(0) = 0
                         DataIn(1) = &HF
                         DataIn(2) = &H4
@@ -818,11 +818,11 @@ ErrorHandler:
     End Function
     '*********************************************************************************************************************************
     Public Sub reset_device()
-        reboot = True
+        Reboot = True
     End Sub
 
     Private Sub Reset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Reset.Click
-        reboot = True
+        Reboot = True
     End Sub
 
     Private Sub Loadfile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Loadfile.Click

@@ -249,7 +249,7 @@ Partial Class Main
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.Timer3 = New System.Windows.Forms.Timer(Me.components)
         Me.Timer4 = New System.Windows.Forms.Timer(Me.components)
-        Me.Timer5 = New System.Windows.Forms.Timer(Me.components)
+        Me.Timer_USB_blink = New System.Windows.Forms.Timer(Me.components)
         Me.Label_grscalever = New System.Windows.Forms.Label
         Me.TabPage1.SuspendLayout()
         Me.GroupBox1.SuspendLayout()

@@ -6,7 +6,7 @@ Partial Public Class Main
 	'Required by the Windows Form Designer
 	Private components As System.ComponentModel.IContainer
 
-	Private Sub Button22_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button_export2excel.Click
+	Private Sub Button_export2excel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button_export2excel.Click
 
 		' The Excel export pastes from the clipboard, so the table is copied there first. This
 		' overwrites whatever the user had on the clipboard.
@@ -103,7 +103,7 @@ Partial Public Class Main
 	End Sub
 
 
-	Private Sub Button20_Click_2(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button_copy_to_clipboard.Click
+	Private Sub Button_copy_to_clipboard_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button_copy_to_clipboard.Click
 
 		copyAlltoClipboard()
 
@@ -149,15 +149,15 @@ Partial Public Class Main
 
 	End Sub
 
-	Private Sub Label1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles label_fw_info.Click
+	Private Sub label_fw_info_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles label_fw_info.Click
 
 	End Sub
 
-	Private Sub Label2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label_fw2.Click
+	Private Sub Label_fw2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label_fw2.Click
 
 	End Sub
 
-	Private Sub Timer5_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer5.Tick
+	Private Sub Timer_USB_blink_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_USB_blink.Tick
 
 		' Only Black and LightGray alternate. Any other color stops the blinking until one of them
 		' is set again.

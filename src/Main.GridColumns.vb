@@ -12,7 +12,7 @@ Partial Public Class Main
     Friend WithEvents Label_sid2 As Label
     Friend WithEvents Timer3 As Timer
     Friend WithEvents Timer4 As Timer
-    Friend WithEvents Timer5 As Timer
+    Friend WithEvents Timer_USB_blink As Timer
     ''' <summary>
     ''' The order of these declarations does not set the grid's column order. That comes from the
     ''' grid's Columns collection and each column's DisplayIndex.

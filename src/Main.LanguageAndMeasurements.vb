@@ -398,15 +398,15 @@ Partial Public Class Main
     Private Sub TextBox_sysbat_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub TextBox21_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_hwid.TextChanged
+    Private Sub TextBox_hwid_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_hwid.TextChanged
 
     End Sub
 
-    Private Sub Label34_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label_hwid.Click
+    Private Sub Label_hwid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label_hwid.Click
 
     End Sub
 
-    Private Sub GroupBox15_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupBox_minfo.Enter
+    Private Sub GroupBox_minfo_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupBox_minfo.Enter
 
     End Sub
 
@@ -480,11 +480,11 @@ Partial Public Class Main
 
     End Sub
 
-    Private Sub DataGridView2_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView_measdata.CellContentClick
+    Private Sub DataGridView_measdata_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView_measdata.CellContentClick
 
     End Sub
 
-    Private Sub Button20_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_data_dload.Click
+    Private Sub Button_data_dload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_data_dload.Click
         Dim nbytes As UInt32
         Dim usiMeasureIndex As UInt32
 
@@ -541,7 +541,7 @@ Partial Public Class Main
         UsbDevice.enable_diag()
     End Sub
 
-    Private Sub Button21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_meter_mem_clear.Click
+    Private Sub Button_meter_mem_clear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_meter_mem_clear.Click
         Dim nbytes As UInt32
         Dim response As MsgBoxResult
 

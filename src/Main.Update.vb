@@ -175,14 +175,14 @@ Partial Public Class Main
 #Region "Device Not Connected"
     ''' <summary>
     ''' The waiting and disconnected states differ only in their message. Both hide the tabs and
-    ''' start Timer5, which only the connected state stops.
+    ''' start Timer_USB_blink, which only the connected state stops.
     ''' </summary>
     Private Sub State_tasks_device_wait()
         TextBox_USB.Text = Translate.TranslateTextualValue("waiting_for_device", "Waiting for device!")
         PictureBox_connstat.Image = My.Resources.Resources.disconnected
         PictureBox_status.BackColor = Color.Salmon
         Hide_tabs()
-        Timer5.Start()
+        Timer_USB_blink.Start()
     End Sub
 
     Private Sub State_tasks_device_connected()
@@ -193,7 +193,7 @@ Partial Public Class Main
         PictureBox_connstat.Image = My.Resources.Resources.connected
         PictureBox_status.BackColor = Color.LightGreen
         Show_tabs()
-        Timer5.Stop()
+        Timer_USB_blink.Stop()
     End Sub
 
     Private Sub State_tasks_device_disconnected()
@@ -201,7 +201,7 @@ Partial Public Class Main
         PictureBox_connstat.Image = My.Resources.Resources.disconnected
         PictureBox_status.BackColor = Color.Salmon
         Hide_tabs()
-        Timer5.Start()
+        Timer_USB_blink.Start()
     End Sub
 
 #End Region
@@ -414,13 +414,13 @@ Partial Public Class Main
             End If
         Next
 
-        Dirsearch = result
+        dirSearch = result
     End Function
 
     ''' <summary>
-    ''' Despite the names, OldestFile ends up as the most recently written .hex file in the startup
-    ''' folder. The loop keeps each file whose write time is strictly later than the best so far, so
-    ''' on a tie the first file seen is kept. With two or more files, all but that one are passed to
+    ''' NewestFile ends up as the most recently written .hex file in the startup folder. The loop
+    ''' keeps each file whose write time is strictly later than the best so far, so on a tie the
+    ''' first file seen is kept. With two or more files, all but that one are passed to
     ''' ftp.Delete_Update, and delete_all passes every file. Example: a.hex written earlier and
     ''' b.hex later returns b.hex and deletes a.hex.
     ''' </summary>
@@ -428,9 +428,9 @@ Partial Public Class Main
         Dim files() As String
         Dim ThisTime As DateTime
         ' Starting point of the search; a file last written before this date is never chosen.
-        Dim OldestTime As DateTime = #1/1/1979#
+        Dim NewestTime As DateTime = #1/1/1979#
         Dim idx As Integer = 0
-        Dim OldestFile As String = 0
+        Dim NewestFile As String = 0
 
         files = dirSearch(Application.StartupPath, ".hex")
 
@@ -439,26 +439,26 @@ Partial Public Class Main
 
                 ThisTime = System.IO.File.GetLastWriteTime(File)
                 ' Only the sign of Compare matters; a positive value means ThisTime is later.
-                Dim check As String = CStr(DateTime.Compare(ThisTime, OldestTime))
+                Dim check As String = CStr(DateTime.Compare(ThisTime, NewestTime))
 
                 If CDbl(check) > 0 Then
-                    OldestTime = ThisTime
-                    OldestFile = File
+                    NewestTime = ThisTime
+                    NewestFile = File
                 End If
                 idx = idx + 1
             Next
             For Each File In files
-                If File <> OldestFile Or delete_all Then
+                If File <> NewestFile Or delete_all Then
                     ftp.Delete_Update(File)
                 End If
             Next
         Else
             ' A single match is returned without deleting anything. With no match, dirSearch's
             ' placeholder makes the result "0".
-            OldestFile = files(0)
+            NewestFile = files(0)
         End If
 
-        CheckForHex = OldestFile
+        CheckForHex = NewestFile
     End Function
 
 #End Region

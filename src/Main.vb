@@ -81,8 +81,8 @@ Partial Public Class Main
             Dim Screenwidth As Integer = Screen.FromControl(Me).Bounds.Size.Width
             Dim Screenheight As Integer = Screen.FromControl(Me).Bounds.Size.Height
 
-            Timer5.Start()
-            Timer5.Interval = 1000
+            Timer_USB_blink.Start()
+            Timer_USB_blink.Interval = 1000
 
             USB_Connect()
             Me.Text = Translate.TranslateTextualValue("version", "Software and Diagnostics Version") + " 1.0 r" + revision.Major
@@ -307,8 +307,8 @@ Partial Public Class Main
                 minus_quality = BufferIn(18).ToString + "%"
                 ' Byte 19 holds the plus correction in tenths, offset by 100. For example, 115
                 ' gives (115 - 100) / 10 = 1.5 and 85 gives -1.5.
-                Dim BufferInReal As Double = ((BufferIn(19) - 100) / 10)
-                plus_quality = FormatNumber(CDbl(BufferInReal.ToString), 1) + "%" 'Divided to one decimal point
+                Dim plus_correction As Double = ((BufferIn(19) - 100) / 10)
+                plus_quality = FormatNumber(CDbl(plus_correction.ToString), 1) + "%" 'Divided to one decimal point
 
                 DataGridView_Grain.Rows.Add(grain_name, null_quality, minus_quality, plus_quality)
                 completed = True
@@ -409,16 +409,16 @@ Partial Public Class Main
                 Dim tempMoisture As Double
                 ' Moisture is in tenths. For example, bytes 1,44 give 300, which is 30.0.
                 tempMoisture = (((BufferIn(1) * 256 + BufferIn(2)) / 10))
-                Dim grain_type_index As UInt32
-                grain_type_index = BufferIn(3) * 256 + BufferIn(4) + 1
+                Dim measurement_number As UInt32
+                measurement_number = BufferIn(3) * 256 + BufferIn(4) + 1
                 Dim tempStandard As Integer
                 ' Temperatures are stored offset by 20. For example, 45 means 25, and the
                 ' converted column is Round(25 * 1.8 + 32) = 77.
                 tempStandard = BufferIn(5) - 20
-                Dim tempinF As Integer
-                tempinF = BufferIn(6) - 20
-                Dim temptype As Integer
-                temptype = BufferIn(7)
+                Dim tempMeasured As Integer
+                tempMeasured = BufferIn(6) - 20
+                Dim force_value As Integer
+                force_value = BufferIn(7)
                 Dim trigger As Byte
                 trigger = BufferIn(8)
                 Dim meastype As Short
@@ -451,24 +451,24 @@ Partial Public Class Main
                     grain_type = CType(DataGridView_Grain.Item(0, BufferIn(10)).Value, String)
                 End If
 
-                Dim BufferInCorrect As Double
+                Dim correctedMoisture As Double
                 If meastype = 0 Then
                     ' For moisture readings the grain's plus correction, read back from column 3
                     ' of the grain table, is added to the raw moisture; no grain (&HFF) adds none.
                     ' Temperature readings leave the sum at 0.
-                    BufferInCorrect = tempMoisture + If(BufferIn(10) = &HFF, 0, DataGridView_Grain.Item(3, BufferIn(10)).Value.Replace("%", ""))
+                    correctedMoisture = tempMoisture + If(BufferIn(10) = &HFF, 0, DataGridView_Grain.Item(3, BufferIn(10)).Value.Replace("%", ""))
                 End If
-                Dim plus_quality As String
-                plus_quality = FormatNumber(CDbl(BufferInCorrect.ToString), 1) + "%" 'Divided to one decimal point
+                Dim moisture_string As String
+                moisture_string = FormatNumber(CDbl(correctedMoisture.ToString), 1) + "%" 'Divided to one decimal point
 
-                ' The index is bytes 3-4 plus one, so its largest value is 65536, which only
+                ' The number is bytes 3-4 plus one, so its largest value is 65536, which only
                 ' occurs when both bytes are &HFF. Such entries get no row and are not counted.
-                If grain_type_index < 65536 Then
+                If measurement_number < 65536 Then
 
                     If meastype = 0 Then
-                        DataGridView_measdata.Rows.Add(grain_type_index, last_item_index, grain_type, plus_quality, tempStandard, Math.Round((tempStandard * 1.8) + 32), tempinF, Math.Round((tempinF * 1.8) + 32), temptype, trigger_string, meastype_string)
+                        DataGridView_measdata.Rows.Add(measurement_number, last_item_index, grain_type, moisture_string, tempStandard, Math.Round((tempStandard * 1.8) + 32), tempMeasured, Math.Round((tempMeasured * 1.8) + 32), force_value, trigger_string, meastype_string)
                     Else
-                        DataGridView_measdata.Rows.Add(grain_type_index, last_item_index, grain_type, "---", "---", "---", tempinF, Math.Round((tempinF * 1.8) + 32), "---", "---", meastype_string)
+                        DataGridView_measdata.Rows.Add(measurement_number, last_item_index, grain_type, "---", "---", "---", tempMeasured, Math.Round((tempMeasured * 1.8) + 32), "---", "---", meastype_string)
                     End If
 
                     DlMeasurements += 1
