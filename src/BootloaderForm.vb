@@ -222,7 +222,6 @@ Public Class BootloaderForm
         DeviceBroadcastHeader.dbcc_size = CType(Marshal.SizeOf(DeviceBroadcastHeader), UInt32)
         DeviceBroadcastHeader.dbcc_reserved = 0
         DeviceBroadcastHeader.dbcc_classguid = InterfaceClassGuid
-        DeviceBroadcastHeaderBuffer = IntPtr.Zero
         DeviceBroadcastHeaderBuffer = Marshal.AllocHGlobal(Marshal.SizeOf(DeviceBroadcastHeader))
         Marshal.StructureToPtr(DeviceBroadcastHeader, DeviceBroadcastHeaderBuffer, False)
         ' Registered on the first call only; a repeat call (only_init_values) keeps that registration.
@@ -642,10 +641,7 @@ ErrorHandler:
 
     End Sub
     Function bw_ConvertFromUnsignedInteger(ByVal Uint As Integer) As Long
-        Dim Thing As Long
-        Thing = Uint And &HFFFF
-
-        Return Thing
+        Return Uint And &HFFFF
     End Function
     '***********************************************************************************************
     'Read thread worker
@@ -830,7 +826,7 @@ ErrorHandler:
     End Sub
 
     Private Sub Binopen_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Binopen.FileOk
-        grain_update_filename = Binopen.FileName.ToString
+        grain_update_filename = Binopen.FileName
         Filenamepath.Text = grain_update_filename
         ' A BIN image is copied starting at address 0, and a file longer than FLASHbuffer throws.
         ' This path patches the vector but does not set EraseBlock.

@@ -12,8 +12,6 @@ Partial Public Class Main
 		' overwrites whatever the user had on the clipboard.
 		copyAlltoClipboard()
 
-		Dim missing As Object = System.Reflection.Missing.Value
-
 		Dim oExcel As Object
 		Dim oBook As Object
 		Dim oSheet As Object

@@ -9,13 +9,11 @@ Partial Public Class Main
     Private Function TranslateFields() As Boolean
 
         Dim ctl As Control
-        Dim nTabIndex As Integer
-        Dim astrTabNames As String
 
         Try
 
             Cursor.Current = Cursors.WaitCursor
-            Dim sLang As String = Translate.GetLanguage()
+            Translate.GetLanguage()
 
             measdata_tab.Text = Translate.TranslateTextualValue("Meas_tab", "Measurement data")
             Software_tab.Text = Translate.TranslateTextualValue("Software_tab", "Software updates")
@@ -43,11 +41,8 @@ Partial Public Class Main
             Button_export2excel.Text = Translate.TranslateTextualValue("Button_export2excel", "Save as xls")
             Button_SaveCSV.Text = Translate.TranslateTextualValue("Button_SaveCSV", "Save as csv")
 
-            ' nTabIndex is not assigned in this method, so this selects tab 0.
-            Me.TabControl.SelectTab(nTabIndex)
+            Me.TabControl.SelectTab(0)
             Dim tab As TabPage = Me.TabControl.SelectedTab
-
-            astrTabNames = tab.Text
 
             For Each ctl In tab.Controls
                 Translate.TranslateControlValue(ctl)
@@ -115,19 +110,19 @@ Partial Public Class Main
             Translate.TranslateTextualValue("new_software_is_available_update", "New Software is available do you want to update?")
             Translate.TranslateTextualValue("software_updates", "SOFTWARE UPDATES")
             Translate.TranslateTextualValue("no_new_software_is_available_update", "No new Software is available!")
-            Translate.TranslateTextualValue("problem1", "There was a problem updating the software. Make sure next time" & Chr(13) & Chr(10) & "you hold down the the " & Chr(34) & "UP" & Chr(34) & " button before clicking " & Chr(34) & "Update" & Chr(34) & ".")
-            Translate.TranslateTextualValue("problem2", "Click " & Chr(34) & "Ok" & Chr(34) & " to be returned to the " & Chr(34) & "Connect" & Chr(34) & " tab. Reconnect the" & Chr(13) & Chr(10) & "tester and try the software update again.")
+            Translate.TranslateTextualValue("problem1", "There was a problem updating the software. Make sure next time" & vbCrLf & "you hold down the the ""UP"" button before clicking ""Update"".")
+            Translate.TranslateTextualValue("problem2", "Click ""Ok"" to be returned to the ""Connect"" tab. Reconnect the" & vbCrLf & "tester and try the software update again.")
             Translate.TranslateTextualValue("software_updating_failed", "Software updating failed!")
             Translate.TranslateTextualValue("software_updatin_failed", "Software update failed!")
-            Translate.TranslateTextualValue("problem3", "There was a problem updating the software. Make sure next time" & Chr(13) & Chr(10) & "you hold down the the " & Chr(34) & "UP" & Chr(34) & " button before clicking " & Chr(34) & "Update" & Chr(34) & ".")
-            Translate.TranslateTextualValue("problem4", "Click " & Chr(34) & "Retry" & Chr(34) & " to be returned to the " & Chr(34) & "Connect" & Chr(34) & " tab. Reconnect the" & Chr(13) & Chr(10) & "tester and try the software update again.")
+            Translate.TranslateTextualValue("problem3", "There was a problem updating the software. Make sure next time" & vbCrLf & "you hold down the the ""UP"" button before clicking ""Update"".")
+            Translate.TranslateTextualValue("problem4", "Click ""Retry"" to be returned to the ""Connect"" tab. Reconnect the" & vbCrLf & "tester and try the software update again.")
             Translate.TranslateTextualValue("device_is_ready", "Device is ready!")
             Translate.TranslateTextualValue("software_update_loaded", "Software update loaded successfully!")
-            Translate.TranslateTextualValue("Label_Soft_inst2.Text", "You will then be returned to the " & Chr(34) & "Connection" & Chr(34) & " tab simply wait for the" & Chr(13) & Chr(10) & "tester to be reconnected.")
+            Translate.TranslateTextualValue("Label_Soft_inst2.Text", "You will then be returned to the ""Connection"" tab simply wait for the" & vbCrLf & "tester to be reconnected.")
             Translate.TranslateTextualValue("Label_Soft_inst3", "During the update do not power off or remove the USB cable!")
             Translate.TranslateTextualValue("updating_software", "Updating software!")
             Translate.TranslateTextualValue("software_update_complete", "Software update complete!")
-            Translate.TranslateTextualValue("update_complete", "Update complete click " & Chr(34) & "OK" & Chr(34) & " to reset the tester." & Chr(13) & Chr(10) & "Be sure to release the " & Chr(34) & "UP" & Chr(34) & " Button")
+            Translate.TranslateTextualValue("update_complete", "Update complete click ""OK"" to reset the tester." & vbCrLf & "Be sure to release the ""UP"" Button")
             Translate.TranslateTextualValue("updating", "Updating!")
 
             GroupBox_minfo.Text = Translate.TranslateTextualValue("Label_minfo", "Software version")
@@ -424,13 +419,6 @@ Partial Public Class Main
 
     Private Sub Button20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
-        Dim STRFILEINI As String
-
-        STRFILEINI = "set.ini"
-
-        Dim a As String
-        a = String.Concat(Application.StartupPath, "\", STRFILEINI)
-
         ahid.skip_connect_tab = True
 
         ahid.Processor_hwid = ""
@@ -569,7 +557,7 @@ Partial Public Class Main
             measdatastatus_label.Text = ""
             ' The count is zeroed only when the meter confirmed the erase. After that, a download
             ' sends no requests until the count is set again.
-            If ahid.exteedata_received Then ahid.number_of_measurements_in_memory = CStr(0)
+            If ahid.exteedata_received Then ahid.number_of_measurements_in_memory = "0"
         End If
     End Sub
     Private Sub measdata_tab_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles measdata_tab.Click

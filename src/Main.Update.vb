@@ -24,8 +24,8 @@ Partial Public Class Main
                 Button_SFT_Cancel.Hide()
                 Button_SFT_Retry.Hide()
 
-                Label_Soft_inst1.Text = Translate.TranslateTextualValue("problem1", "There was a problem updating the software. Make sure next time" & vbCrLf & "you hold down the the ""UP"" button before clicking ""Update""." & "")
-                Label_Soft_inst2.Text = Translate.TranslateTextualValue("problem2", "Click ""Ok"" to be returned to the ""Connect"" tab. Reconnect the" & vbCrLf & "tester and try the software update again." & "")
+                Label_Soft_inst1.Text = Translate.TranslateTextualValue("problem1", "There was a problem updating the software. Make sure next time" & vbCrLf & "you hold down the the ""UP"" button before clicking ""Update"".")
+                Label_Soft_inst2.Text = Translate.TranslateTextualValue("problem2", "Click ""Ok"" to be returned to the ""Connect"" tab. Reconnect the" & vbCrLf & "tester and try the software update again.")
                 ProgressBar_Soft_update.Value = 0
                 ' Stopping the timer freezes update_timeout, so this guidance is written once and
                 ' not on later ticks.
@@ -41,8 +41,8 @@ Partial Public Class Main
                 Button_SFT_Cancel.Hide()
                 Button_SFT_Update.Hide()
                 Button_SFT_Retry.Show()
-                Label_Soft_inst1.Text = Translate.TranslateTextualValue("problem3", "There was a problem updating the software. Make sure next time" & vbCrLf & "you hold down the the ""UP"" button before clicking ""Update""." & "")
-                Label_Soft_inst2.Text = Translate.TranslateTextualValue("problem4", "Click ""Retry"" to be returned to the ""Connect"" tab. Reconnect the" & vbCrLf & "tester and try the software update again." & "")
+                Label_Soft_inst1.Text = Translate.TranslateTextualValue("problem3", "There was a problem updating the software. Make sure next time" & vbCrLf & "you hold down the the ""UP"" button before clicking ""Update"".")
+                Label_Soft_inst2.Text = Translate.TranslateTextualValue("problem4", "Click ""Retry"" to be returned to the ""Connect"" tab. Reconnect the" & vbCrLf & "tester and try the software update again.")
                 ProgressBar_Soft_update.Value = 0
                 Timer_update_timeout.Enabled = False
             End If
@@ -128,8 +128,8 @@ Partial Public Class Main
                 Label_Soft_inst1.Show()
                 Label_Soft_inst2.Show()
                 Label_Soft_inst3.Show()
-                Label_Soft_inst1.Text = Translate.TranslateTextualValue("Label_Soft_inst1.text", "Once the software update is complete click ""Ok"" and the tester" & vbCrLf & "will be Reset." & "")
-                Label_Soft_inst2.Text = Translate.TranslateTextualValue("Label_Soft_inst2.Text", "You will then be returned to the ""Connection"" tab simply wait for the" & vbCrLf & "tester to be reconnected." & "")
+                Label_Soft_inst1.Text = Translate.TranslateTextualValue("Label_Soft_inst1.text", "Once the software update is complete click ""Ok"" and the tester" & vbCrLf & "will be Reset.")
+                Label_Soft_inst2.Text = Translate.TranslateTextualValue("Label_Soft_inst2.Text", "You will then be returned to the ""Connection"" tab simply wait for the" & vbCrLf & "tester to be reconnected.")
                 Label_Soft_inst3.Text = Translate.TranslateTextualValue("Label_Soft_inst3", "During the update do not power off or remove the USB cable!")
                 ProgressBar_Soft_update.Value = 2
             End If
@@ -232,7 +232,6 @@ Partial Public Class Main
     Private Function CreateFieldsForInitLoad(ByVal bXML As Boolean) As Boolean
         Try
             Dim ctlTrans As Control
-            Dim sPageText As String
 
             Cursor.Current = Cursors.WaitCursor
 
@@ -270,7 +269,6 @@ Partial Public Class Main
             Diag_tab.Text = Translate.TranslateTextualValue("Diag_tab", "Diagnostics")
 
             With TabControl.SelectedTab
-                sPageText = .Text
                 For Each ctlTrans In .Controls
                     Translate.TranslateControlValue(ctlTrans)
                 Next
@@ -347,16 +345,16 @@ Partial Public Class Main
 
             Translate.TranslateTextualValue("software_updates", "SOFTWARE UPDATES")
             Translate.TranslateTextualValue("no_new_software_is_available_update", "No new Software is available!")
-            Translate.TranslateTextualValue("problem1", "There was a problem updating the software. Make sure next time" & vbCrLf & "you hold down the the ""UP"" button before clicking ""Update""." & "")
-            Translate.TranslateTextualValue("problem2", "Click ""Ok"" to be returned to the ""Connect"" tab. Reconnect the" & vbCrLf & "tester and try the software update again." & "")
+            Translate.TranslateTextualValue("problem1", "There was a problem updating the software. Make sure next time" & vbCrLf & "you hold down the the ""UP"" button before clicking ""Update"".")
+            Translate.TranslateTextualValue("problem2", "Click ""Ok"" to be returned to the ""Connect"" tab. Reconnect the" & vbCrLf & "tester and try the software update again.")
             Translate.TranslateTextualValue("software_updating_failed", "Software updating failed!")
             Translate.TranslateTextualValue("software_updatin_failed", "Software update failed!")
-            Translate.TranslateTextualValue("problem3", "There was a problem updating the software. Make sure next time" & vbCrLf & "you hold down the the ""UP"" button before clicking ""Update""." & "")
-            Translate.TranslateTextualValue("problem4", "Click ""Retry"" to be returned to the ""Connect"" tab. Reconnect the" & vbCrLf & "tester and try the software update again." & "")
+            Translate.TranslateTextualValue("problem3", "There was a problem updating the software. Make sure next time" & vbCrLf & "you hold down the the ""UP"" button before clicking ""Update"".")
+            Translate.TranslateTextualValue("problem4", "Click ""Retry"" to be returned to the ""Connect"" tab. Reconnect the" & vbCrLf & "tester and try the software update again.")
             Translate.TranslateTextualValue("device_is_ready", "Device is ready!") 'Device is ready!
             Translate.TranslateTextualValue("software_update_loaded", "Software update loaded successfully!")
-            Translate.TranslateTextualValue("Label_Soft_inst1", "Once the software update is complete click ""Ok"" and the tester" & vbCrLf & "will be Reset." & "")
-            Translate.TranslateTextualValue("Label_Soft_inst2.Text", "You will then be returned to the ""Connection"" tab simply wait for the" & vbCrLf & "tester to be reconnected." & "")
+            Translate.TranslateTextualValue("Label_Soft_inst1", "Once the software update is complete click ""Ok"" and the tester" & vbCrLf & "will be Reset.")
+            Translate.TranslateTextualValue("Label_Soft_inst2.Text", "You will then be returned to the ""Connection"" tab simply wait for the" & vbCrLf & "tester to be reconnected.")
             Translate.TranslateTextualValue("Label_Soft_inst3", "During the update do not power off or remove the USB cable!")
             Translate.TranslateTextualValue("updating_software", "Updating software!")
             Translate.TranslateTextualValue("software_update_complete", "Software update complete!")
@@ -371,7 +369,7 @@ Partial Public Class Main
             ' form name.
             Translate.SetForm("updates.vb")
 
-            Translate.TranslateTextualValue("checking", "Press and hold down the ""UP"" button on the tester then" & vbCrLf & "click ""Update"". Once the update starts the ""UP"" button" & vbCrLf & "can be released." & "")
+            Translate.TranslateTextualValue("checking", "Press and hold down the ""UP"" button on the tester then" & vbCrLf & "click ""Update"". Once the update starts the ""UP"" button" & vbCrLf & "can be released.")
             Translate.TranslateTextualValue("update_failed", "Update failed!")
             Translate.TranslateTextualValue("update_failed2", " Update failed click ""Update"" to try again.")
             Translate.TranslateTextualValue("update_complete", "Update complete!")
@@ -429,8 +427,7 @@ Partial Public Class Main
         Dim ThisTime As DateTime
         ' Starting point of the search; a file last written before this date is never chosen.
         Dim NewestTime As DateTime = #1/1/1979#
-        Dim idx As Integer = 0
-        Dim NewestFile As String = 0
+        Dim NewestFile As String = "0"
 
         files = dirSearch(Application.StartupPath, ".hex")
 
@@ -439,13 +436,10 @@ Partial Public Class Main
 
                 ThisTime = System.IO.File.GetLastWriteTime(File)
                 ' Only the sign of Compare matters; a positive value means ThisTime is later.
-                Dim check As String = CStr(DateTime.Compare(ThisTime, NewestTime))
-
-                If CDbl(check) > 0 Then
+                If DateTime.Compare(ThisTime, NewestTime) > 0 Then
                     NewestTime = ThisTime
                     NewestFile = File
                 End If
-                idx = idx + 1
             Next
             For Each File In files
                 If File <> NewestFile Or delete_all Then

@@ -112,15 +112,15 @@ Partial Public Class Main
 
                     'Flashing can continue
                     disable_device_detection = True
-                    Dim Result As String
+                    Dim Result As DialogResult
                     Using New Centered_MessageBox(Me)
                         Result = MessageBox.Show(Me, Translate.TranslateTextualValue("reflash", "reflash"), "", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                     End Using
 
                     software_update_filename = do_hexcheck
-                    ' 6 is DialogResult.Yes. Choosing No marks the file for deletion the next time
+                    ' Choosing No marks the file for deletion the next time
                     ' a meter connects.
-                    If Result = 6 Then
+                    If Result = DialogResult.Yes Then
                         'Yes was choosen
                         Call debrick_device(True)
 
@@ -308,7 +308,7 @@ Partial Public Class Main
                 ' Byte 19 holds the plus correction in tenths, offset by 100. For example, 115
                 ' gives (115 - 100) / 10 = 1.5 and 85 gives -1.5.
                 Dim plus_correction As Double = ((BufferIn(19) - 100) / 10)
-                plus_quality = FormatNumber(CDbl(plus_correction.ToString), 1) + "%" 'Divided to one decimal point
+                plus_quality = FormatNumber(plus_correction, 1) + "%" 'Divided to one decimal point
 
                 DataGridView_Grain.Rows.Add(grain_name, null_quality, minus_quality, plus_quality)
                 completed = True
@@ -377,7 +377,7 @@ Partial Public Class Main
                 If Len(serial_text) > 0 Then
                     ' This takes the part after the dot in TextBox_SFT_version, which the cmd 7
                     ' reply fills in.
-                    rv = CInt(serial_text.Split(CChar("."))(1))
+                    rv = CInt(serial_text.Split("."c)(1))
 
                 End If
 
@@ -459,7 +459,7 @@ Partial Public Class Main
                     correctedMoisture = tempMoisture + If(BufferIn(10) = &HFF, 0, DataGridView_Grain.Item(3, BufferIn(10)).Value.Replace("%", ""))
                 End If
                 Dim moisture_string As String
-                moisture_string = FormatNumber(CDbl(correctedMoisture.ToString), 1) + "%" 'Divided to one decimal point
+                moisture_string = FormatNumber(correctedMoisture, 1) + "%" 'Divided to one decimal point
 
                 ' The number is bytes 3-4 plus one, so its largest value is 65536, which only
                 ' occurs when both bytes are &HFF. Such entries get no row and are not counted.
@@ -624,8 +624,7 @@ Partial Public Class Main
         ' Command &H14 (20) is placed in byte 35 and sent again after each reply. The loop ends
         ' only when a cmd 20 reply reports the up button held.
         While up_button_pressed = False
-            Dim index As Integer = 35
-            BufferOut(index) = &H14
+            BufferOut(35) = &H14
 
             AHid_Write(IntfTrans, BufferOut, 64, written)
             ' The flag is cleared after the write. The reply is handled only as a window message

@@ -26,17 +26,17 @@ Module UsbDevice
     ''' </summary>
     Public Sub enable_diag()
         Dim answer_byte As UInteger
-        BufferOut(35) = &HBI     'enable diagnostics
+        BufferOut(35) = &HB      'enable diagnostics
         ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
-        BufferOut(35) = &H8I     'disable testing green button 
-        BufferOut(32) = &H0I
+        BufferOut(35) = &H8      'disable testing green button 
+        BufferOut(32) = &H0
         ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
     End Sub
 
     Public Sub disable_diag()
         Dim answer_byte As UInteger
-        BufferOut(35) = &H8I                                        'disable testing green button 
-        BufferOut(32) = &H1I
+        BufferOut(35) = &H8                                         'disable testing green button 
+        BufferOut(32) = &H1
         ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
     End Sub
 
@@ -48,7 +48,7 @@ Module UsbDevice
         ' The request is resent whenever a wait ends without a reply. usb_timeout is cleared after
         ' each send, so each try gets about three ticks.
         While Not completed
-            BufferOut(35) = &H7I                                    'device firmware and MCU code request
+            BufferOut(35) = &H7                                     'device firmware and MCU code request
             ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
             usb_timeout = 0
             While completed = False And usb_timeout < 3 And UsbCommTout = False And ExitThread = False
@@ -58,7 +58,7 @@ Module UsbDevice
         completed = False
         ' This request is resent the same way, usb_timeout cleared after each send.
         While Not completed
-            BufferOut(35) = &HDI                                    'ask for grain table index   d
+            BufferOut(35) = &HD                                     'ask for grain table index   d
             ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
             usb_timeout = 0
             While completed = False And usb_timeout < 3 And UsbCommTout = False And ExitThread = False
@@ -67,7 +67,7 @@ Module UsbDevice
         End While
         If usb_timeout >= 3 Then UsbCommTout = True     'the waiting loops end on a timeout, so the timeout flag is set here
         completed = False
-        BufferOut(35) = &H10I                                       'found package 10, mod-UI-bussy
+        BufferOut(35) = &H10                                        'found package 10, mod-UI-bussy
         ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
         enable_diag()
         Timer_usb_tout.Enabled = False
@@ -78,7 +78,7 @@ Module UsbDevice
         disable_diag()
         Timer_usb_tout.Enabled = True
         completed = False
-        BufferOut(35) = &H3I                                        'ask for total number of grains
+        BufferOut(35) = &H3                                         'ask for total number of grains
         ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
         usb_timeout = 0
         While completed = False And usb_timeout < 3 And UsbCommTout = False And ExitThread = False
@@ -92,7 +92,7 @@ Module UsbDevice
 
     Public Sub buzzer()
         Dim answer_byte As UInteger
-        BufferOut(35) = &HAI                    'buzzer short one beep
+        BufferOut(35) = &HA                     'buzzer short one beep
         ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
     End Sub
 
@@ -111,19 +111,19 @@ Module UsbDevice
 
     Public Sub reset_package()
         Dim answer_byte As UInteger
-        BufferOut(35) = &HEI                                        'reset the scale
+        BufferOut(35) = &HE                                         'reset the scale
         ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
     End Sub
 
     Public Sub reset_package_fixed()
         Dim answer_byte As UInteger
-        BufferOut(35) = &HFI                                        'reset executed without disabling diags
+        BufferOut(35) = &HF                                         'reset executed without disabling diags
         ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
     End Sub
 
     Public Sub reset_tester()
         Dim answer_byte As UInteger
-        BufferOut(35) = &H9I                                        'reset the Tester
+        BufferOut(35) = &H9                                         'reset the Tester
         ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
     End Sub
 

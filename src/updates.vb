@@ -44,7 +44,7 @@ Module updates
         disable_diag()
 
         completed = False
-        BufferOut(35) = &H6I
+        BufferOut(35) = &H6
         ahid.AHid_Write(IntfTrans, BufferOut, 64, answer_byte)
         While Not completed
             Application.DoEvents()
