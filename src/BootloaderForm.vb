@@ -77,7 +77,6 @@ Public Class BootloaderForm
     Dim Sync As Boolean
     Dim EraseBlock As Boolean
     Dim Write64 As Boolean
-    Dim DataRecieved As Boolean
     Dim ExpectAck As Boolean
     Dim ExpectInfo As Boolean
     Dim readindex As UInt16
@@ -436,8 +435,7 @@ ErrorHandler:
     End Function
     '*********************************************************************************************************************************
     Private Sub FormUpdateTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FormUpdateTimer.Tick
-        ' One reply row is handled per tick (6 ms interval) while readindex trails writeindex, so a
-        ' row stored while DataRecieved is being cleared is still handled on the next tick.
+        ' One reply row is handled per tick (6 ms interval) while readindex trails writeindex.
         If AttachedState = True Then
             StatusBox_txtbx.Text = "Connected"
             If Not oneshot Then
@@ -490,10 +488,6 @@ ErrorHandler:
                 End If
 
                 Dlg_OnDataReceived()
-
-                If readindex = writeindex Then
-                    DataRecieved = False
-                End If
 
             End If
         End If
@@ -686,8 +680,6 @@ ErrorHandler:
                             Else
                                 writeindex += 1
                             End If
-
-                            DataRecieved = True
                         End If
                     End If
 
